@@ -1,0 +1,205 @@
+Imports System.Data.OleDb
+Imports System.Xml
+Imports System.Net
+Imports System.ComponentModel
+Imports System.IO
+Public Class LoadNewsDlg
+    Dim xmldoc As New XmlDocument()
+    Public Server As String, Port As Integer, IsUsed As Integer
+    Private isBusy As Boolean
+    Private websiteNodes As XmlNodeList
+    Private webSiteNode As XmlNode
+    Private mainnews As String, restext As String
+    Private cn As OleDbConnection
+    Private ds As New DataSet
+    Private cmd As OleDbCommand = New OleDbCommand("select id, name from category", cn)
+    Private id As Integer, title As String, catid As Integer, vremya As Date, imageq As String
+
+    Private svImage As Image
+    Private objImage As MemoryStream
+    Dim sURL As String
+    Const isdown As String = "PV"
+
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Close()
+    End Sub
+    Sub CheckProxy()
+        Dim cn As OleDbConnection
+        Dim cmd As OleDbCommand
+        Dim reader As OleDbDataReader
+        Dim ds As New DataSet
+        Dim val As Integer = 1, s2 As String
+        cn = New OleDbConnection("provider=Microsoft.Jet.OLEDB.4.0;data source=main;Persist Security Info=True;Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER")
+        cmd = New OleDbCommand("select id, server,port,isused from proxy where id=1", cn)
+        cn.Open()
+        Try
+            reader = cmd.ExecuteReader()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+        While reader.Read
+            s2 = CStr(reader(2).ToString)
+            If reader(3) = 1 Then
+                IsUsed = 1
+                Server = reader(1).ToString
+                Port = CStr(reader(2).ToString)
+            Else
+                IsUsed = 0
+                Server = reader(1).ToString
+                Port = CStr(reader(2).ToString)
+            End If
+
+        End While
+        reader.Close()
+        cn.Close()
+    End Sub
+
+    Private Sub Dialog2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ProgressBar1.Visible = False
+        ProgressBar1.Value = 0
+        Label1.Text = "Press 'Load' to download news"
+    End Sub
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        loadNews()
+    End Sub
+    Public Sub loadNews(Optional ByVal isdown As Object = "download")
+        restext = "Download complete!!!"
+        Dim myproxy As New WebProxy(Server, Port)
+        cn = New OleDbConnection("provider=Microsoft.Jet.OLEDB.4.0;data source=main;Persist Security Info=True;Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER")
+        Try
+            Dim newsUri As Uri
+            Dim strLoginname As String
+            CheckProxy()
+            If isdown = "download" Then
+                Button1.Enabled = False
+                strLoginname = "'"
+                newsUri = New Uri("http://" + "portal.example/getnews.php?date1=" + Format(Date1.Value, "yyyy-MM-dd") + "&date2=" + Format(Date2.Value, "yyyy-MM-dd") + strLoginname + "&user_loginname=" + LoginForm.UsernameTextBox.Text + "&user_password=" + LoginForm.PasswordTextBox.Text)
+                If IsUsed = 1 Then
+                    webClient.Proxy = myproxy
+                    webClient.DownloadFileAsync(newsUri, "~news.tmp")
+                Else
+                    webClient.DownloadFileAsync(newsUri, "~news.tmp")
+                End If
+            End If
+        Catch
+            MsgBox(LoginForm.check)
+            Label1.Text = LoginForm.check
+            Button1.Enabled = True
+        End Try
+        If Not webClient.IsBusy Then
+            Try
+
+                xmldoc.Load("~news.tmp")
+                websiteNodes = xmldoc.GetElementsByTagName("row")
+                cn.Open()
+
+                For Each webSiteNode In websiteNodes
+
+                    mainnews = ""
+                    Dim subMainnews As String = ""
+                    Dim websitedetails As XmlNodeList = webSiteNode.ChildNodes
+                    For Each websitedetail As XmlNode In websitedetails
+
+
+                        If websitedetail.Name = "news_id" Then id = CInt(websitedetail.InnerText)
+                        If websitedetail.Name = "news_category" Then catid = CInt(websitedetail.InnerText)
+                        If websitedetail.Name = "news_title" Then title = websitedetail.InnerText
+                        If websitedetail.Name = "spisokimage" Then imageq = websitedetail.InnerText
+                        If websitedetail.Name = "news_body" Then subMainnews = websitedetail.InnerText
+                        If websitedetail.Name = "news_extended" Then mainnews = websitedetail.InnerText
+                        If websitedetail.Name = "news_nomdate" Then
+                            vremya = Format(CDate(websitedetail.InnerText), "dd.MM.yyyy HHHH:mm")
+                        End If
+                    Next websitedetail
+                    cmd = New OleDbCommand("insert into news(id, catid,title,mainnews,newsdate, picture) values (@id,@catid,@title,@mainnews, @vremya, @imageq)", cn)
+                    Dim parameter As OleDbParameter
+                    parameter = cmd.Parameters.AddWithValue("@id", SqlDbType.Int)
+                    parameter = cmd.Parameters.AddWithValue("@catid", SqlDbType.Int)
+                    parameter = cmd.Parameters.AddWithValue("@title", SqlDbType.VarChar)
+                    parameter = cmd.Parameters.AddWithValue("@mainnews", SqlDbType.VarChar)
+                    parameter = cmd.Parameters.AddWithValue("@vremya", SqlDbType.DateTime)
+                    parameter = cmd.Parameters.AddWithValue("@imageq", SqlDbType.VarChar)
+                    cmd.Parameters("@id").Value = id
+                    cmd.Parameters("@catid").Value = catid
+                    cmd.Parameters("@title").Value = title
+                    cmd.Parameters("@mainnews").Value = subMainnews & mainnews
+                    cmd.Parameters("@imageq").Value = imageq
+                    cmd.Parameters("@vremya").Value = vremya
+
+                    sURL = Trim("http://portal.example/e107_images/newspost_images/" & imageq)
+                    Dim url As New Uri(sURL)
+
+                    If Not sURL.ToLower().StartsWith("http://") Then
+                        sURL = "http://" & sURL
+                    End If
+
+
+                    If IsUsed = 1 Then
+                        webClient.Proxy = myproxy
+                    End If
+
+
+                    Dim KB As Byte = Nothing
+                    Dim myUri As New Uri(sURL)
+                    objImage = New MemoryStream(WebClient1.DownloadData((myUri)))
+
+
+                    svImage = Image.FromStream(objImage)
+
+                    Dim picFolder As String = Path.GetFullPath("pic/")
+                    Dim picPath As String = Path.GetFullPath(picFolder & imageq)
+                    If picPath.StartsWith(picFolder, StringComparison.OrdinalIgnoreCase) Then
+                        svImage.Save(picPath)
+                    End If
+                    Try
+                        cmd.ExecuteNonQuery()
+
+                    Catch
+                    End Try
+
+
+                Next
+                cn.Close()
+                Label1.Text = restext
+                My.Computer.FileSystem.DeleteFile("~news.tmp")
+                Form1.ChangePage(1, #3/12/1999#)
+            Catch
+            End Try
+        End If
+    End Sub
+    Private Sub webClient_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles webClient.DownloadFileCompleted
+        loadNews("no")
+        ProgressBar1.Visible = False
+        Button1.Enabled = True
+    End Sub
+
+    Private Sub webClient_DownloadProgressChanged(ByVal sender As Object, ByVal e As System.Net.DownloadProgressChangedEventArgs) Handles webClient.DownloadProgressChanged
+        ProgressBar1.Visible = True
+        ProgressBar1.Value = e.ProgressPercentage
+    End Sub
+
+    Private Sub Date2_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles Date2.CloseUp
+        Dim Dateasked As Date
+        Dateasked = Date2.Value
+        If Not Dateasked.Date <= Today Then
+            MsgBox("You can't select this date", vbInformation)
+            Date2.Value = Today
+        End If
+
+    End Sub
+
+    Private Sub Date2_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Date2.ValueChanged
+
+    End Sub
+
+    Private Sub WebClient1_DownloadProgressChanged(ByVal sender As Object, ByVal e As System.Net.DownloadProgressChangedEventArgs) Handles WebClient1.DownloadProgressChanged
+        ProgressBar1.Visible = True
+        ProgressBar1.Value = e.ProgressPercentage
+    End Sub
+End Class
