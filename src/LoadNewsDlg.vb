@@ -70,12 +70,12 @@ Public Class LoadNewsDlg
     End Sub
     Public Sub loadNews(Optional ByVal isdown As Object = "download")
         restext = "Download complete!!!"
+        CheckProxy()
         Dim myproxy As New WebProxy(Server, Port)
         cn = New OleDbConnection("provider=Microsoft.Jet.OLEDB.4.0;data source=main;Persist Security Info=True;Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER")
         Try
             Dim newsUri As Uri
             Dim strLoginname As String
-            CheckProxy()
             If isdown = "download" Then
                 Button1.Enabled = False
                 strLoginname = "'"
@@ -114,7 +114,7 @@ Public Class LoadNewsDlg
                         If websitedetail.Name = "news_body" Then subMainnews = websitedetail.InnerText
                         If websitedetail.Name = "news_extended" Then mainnews = websitedetail.InnerText
                         If websitedetail.Name = "news_nomdate" Then
-                            vremya = Format(CDate(websitedetail.InnerText), "dd.MM.yyyy HHHH:mm")
+                            vremya = Format(CDate(websitedetail.InnerText), "s")
                         End If
                     Next websitedetail
                     cmd = New OleDbCommand("insert into news(id, catid,title,mainnews,newsdate, picture) values (@id,@catid,@title,@mainnews, @vremya, @imageq)", cn)
@@ -141,7 +141,7 @@ Public Class LoadNewsDlg
 
 
                     If IsUsed = 1 Then
-                        webClient.Proxy = myproxy
+                        WebClient1.Proxy = myproxy
                     End If
 
 
