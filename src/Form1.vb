@@ -60,6 +60,6 @@ Public Class Form1
 
     ' LoginForm is only hidden behind this window: closing it ends the program.
     Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        LoginForm.Close()
+        Application.Exit()
     End Sub
 End Class

@@ -191,7 +191,7 @@ Public Class OptionsDlg
                 For Each xNodes As XmlNode In xNode
                     Dim attrCol As XmlAttributeCollection = xNodes.Attributes
                     Dim attr As XmlAttribute
-                    attr = attrCol.Item("id")
+                    attr = attrCol.ItemOf("id")
                     CheckedListBox1.Items.Add(xNodes.InnerText)
                     AllCodes(indexforcode) = attr.Value
                     indexforcode = indexforcode + 1
