@@ -184,7 +184,7 @@ Public Class LoadNewsDlg
         ProgressBar1.Value = e.ProgressPercentage
     End Sub
 
-    Private Sub Date2_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles Date2.CloseUp
+    Private Sub Date2_CloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles Date2.CloseUp, Date2.ValueChanged
         Dim Dateasked As Date
         Dateasked = Date2.Value
         If Not Dateasked.Date <= Today Then

@@ -160,6 +160,8 @@ Public Class JobTests
                     Return
                 End If
                 Dim dialog As Daily.LoadNewsDlg = window
+                dialog.Date2.Value = Today.AddDays(1)
+                Assert.Equal(Today, dialog.Date2.Value)
                 LoadNews(dialog, #11/1/2026#, #11/20/2026#)
                 Assert.Equal("Download complete!!!", dialog.Label1.Text)
                 LoadNews(dialog, #11/1/2026#, #11/20/2026#)
@@ -169,6 +171,7 @@ Public Class JobTests
             New Object() {102L, 2L, "Home side wins the cup", "A late goal settled the final. The team returns to the city on Sunday.", #11/9/2026 6:40:00 PM#, "stadium.png"},
             New Object() {104L, 1L, "New bridge opens to traffic", "Cars crossed the new bridge for the first time this morning. Trams follow in spring.", #11/18/2026 7:30:00 AM#, "bridge.png"}},
             Sql("select * from news order by id"))
+        Assert.Equal({"You can't select this date"}, Messages)
         Assert.Equal({"bridge.png", "harbour.png", "stadium.png"}, Directory.GetFiles("pic").Select(AddressOf Path.GetFileName).OrderBy(Function(name) name))
         Assert.StartsWith("New bridge opens to traffic|", page)
         Assert.EndsWith("|True|page 1 of 3", page)
