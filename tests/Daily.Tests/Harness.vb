@@ -29,9 +29,9 @@ Friend Module Harness
             Next
         End Sub) With {.IsBackground = True}
 
-    ' Runs body on the jobs' thread, in the caller's culture, with new default instances of the forms, in a new working folder with pic/.
-    ' A timer closes each modal window: a message box's text goes to Messages; any other window is first handed to
-    ' onDialog.
+    ' Runs body on the jobs' thread, in the caller's culture, with new default instances of the forms, in a new
+    ' working folder with pic/. A timer closes each modal window: a message box's text goes to Messages; any other
+    ' window is first handed to onDialog.
     Public Sub Run(ByVal body As Action, Optional ByVal onDialog As Action(Of Form) = Nothing)
         Environment.CurrentDirectory = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName(), "pic")).Parent.FullName
         Messages.Clear()
