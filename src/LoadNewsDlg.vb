@@ -42,6 +42,8 @@ Public Class LoadNewsDlg
             reader = cmd.ExecuteReader()
         Catch ex As Exception
             MsgBox(ex.Message)
+            cn.Close()
+            Exit Sub
         End Try
         While reader.Read
             s2 = CStr(reader(2).ToString)
@@ -70,20 +72,22 @@ Public Class LoadNewsDlg
     End Sub
     Public Sub loadNews(Optional ByVal isdown As Object = "download")
         restext = "Download complete!!!"
-        CheckProxy()
-        Dim myproxy As New WebProxy(Server, Port)
+        Dim myproxy As WebProxy
         cn = New OleDbConnection("provider=Microsoft.Jet.OLEDB.4.0;data source=main;Persist Security Info=True;Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER")
         Try
             Dim newsUri As Uri
             Dim strLoginname As String
+            CheckProxy()
+            myproxy = New WebProxy(Server, Port)
             If isdown = "download" Then
                 Button1.Enabled = False
-                strLoginname = "'"
-                newsUri = New Uri("http://" + "portal.example/getnews.php?date1=" + Format(Date1.Value, "yyyy-MM-dd") + "&date2=" + Format(Date2.Value, "yyyy-MM-dd") + strLoginname + "&user_loginname=" + LoginForm.UsernameTextBox.Text + "&user_password=" + LoginForm.PasswordTextBox.Text)
+                strLoginname = ""
+                newsUri = New Uri("http://" + "portal.example/getnews.php?date1=" + Format(Date1.Value, "yyyy-MM-dd") + "&date2=" + Format(Date2.Value, "yyyy-MM-dd") + strLoginname + "&user_loginname=" + Uri.EscapeDataString(LoginForm.UsernameTextBox.Text) + "&user_password=" + Uri.EscapeDataString(LoginForm.PasswordTextBox.Text))
                 If IsUsed = 1 Then
                     webClient.Proxy = myproxy
                     webClient.DownloadFileAsync(newsUri, "~news.tmp")
                 Else
+                    webClient.Proxy = WebRequest.DefaultWebProxy
                     webClient.DownloadFileAsync(newsUri, "~news.tmp")
                 End If
             End If
@@ -91,6 +95,7 @@ Public Class LoadNewsDlg
             MsgBox(LoginForm.check)
             Label1.Text = LoginForm.check
             Button1.Enabled = True
+            Exit Sub
         End Try
         If Not webClient.IsBusy Then
             Try
@@ -142,6 +147,8 @@ Public Class LoadNewsDlg
 
                     If IsUsed = 1 Then
                         WebClient1.Proxy = myproxy
+                    Else
+                        WebClient1.Proxy = WebRequest.DefaultWebProxy
                     End If
 
 
@@ -157,6 +164,8 @@ Public Class LoadNewsDlg
                     If picPath.StartsWith(picFolder, StringComparison.OrdinalIgnoreCase) Then
                         svImage.Save(picPath)
                     End If
+                    svImage.Dispose()
+                    objImage.Dispose()
                     Try
                         cmd.ExecuteNonQuery()
 
@@ -169,12 +178,14 @@ Public Class LoadNewsDlg
                 Label1.Text = restext
                 My.Computer.FileSystem.DeleteFile("~news.tmp")
                 Form1.ChangePage(1, #3/12/1999#)
-            Catch
+            Catch ex As Exception
+                cn.Close()
+                MsgBox(ex.Message)
             End Try
         End If
     End Sub
     Private Sub webClient_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles webClient.DownloadFileCompleted
-        loadNews("no")
+        If e.Error Is Nothing Then loadNews("no") Else MsgBox(LoginForm.check)
         ProgressBar1.Visible = False
         Button1.Enabled = True
     End Sub

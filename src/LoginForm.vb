@@ -48,6 +48,7 @@ Public Class LoginForm
                 Dim razmerMS2 As New MemoryStream(webClient.DownloadData(uri_category.ToString()))
                 doc2.Load(razmerMS2)
             Else
+                webClient.Proxy = WebRequest.DefaultWebProxy
                 Dim uri_category As New Uri("http://news-service.example/getcategory.php?user_loginname=" & Uri.EscapeDataString(UsernameTextBox.Text))
                 Dim uri_login As New Uri("http://news-service.example/getlogin.php?user_loginname=" & Uri.EscapeDataString(UsernameTextBox.Text) & "&user_password=" & Uri.EscapeDataString(PasswordTextBox.Text))
 
@@ -116,6 +117,8 @@ Public Class LoginForm
 
         Catch
             MsgBox(check)
+        Finally
+            con.Close()
         End Try
 
     End Sub
@@ -140,6 +143,8 @@ Public Class LoginForm
             dr = cmd.ExecuteReader()
         Catch ex As Exception
             MsgBox(ex.Message)
+            con.Close()
+            Exit Sub
         End Try
         Dim count As Integer = 0
         Do While dr.Read()

@@ -83,6 +83,8 @@ Public Class OptionsDlg
             reader = cmd.ExecuteReader()
         Catch exp As Exception
             MsgBox(exp.Message)
+            cn.Close()
+            Exit Sub
         End Try
 
         ' Disabled fields are still filled so the stored values show when the proxy is turned back
@@ -107,6 +109,8 @@ Public Class OptionsDlg
             reader = cmd.ExecuteReader()
         Catch exp As Exception
             MsgBox(exp.Message)
+            cn.Close()
+            Exit Sub
         End Try
         Dim IndexOfCityCombo As Integer = 0
         While (reader.Read())
@@ -149,6 +153,8 @@ Public Class OptionsDlg
             reader = cmd2.ExecuteReader()
         Catch exp As Exception
             MsgBox(exp.Message)
+            cn.Close()
+            Exit Sub
         End Try
 
         ' Picture files are deleted before the rows because each file name comes from column 5 of
@@ -181,6 +187,7 @@ Public Class OptionsDlg
                 xmldoc.Load(mem)
             Else
                 Dim uri As New Uri("http://xoap.weather.com/search/search?where='" & City.Text & "'")
+                Me.webClient.Proxy = WebRequest.DefaultWebProxy
                 Dim mem As MemoryStream
                 mem = New MemoryStream(webClient.DownloadData(uri.ToString))
                 xmldoc.Load(mem)

@@ -53,9 +53,8 @@ Public Module NewsService
                 rows = From c In data.<category> Where categories.Contains(c.@id)
                        Select <row><category_id><%= c.@id %></category_id><category_name><%= c.@name %></category_name></row>
             Case "/getnews.php"
-                ' The program puts a quote after date2.
                 Dim first As Date = Date.Parse(Value(query, "date1"), Globalization.CultureInfo.InvariantCulture)
-                Dim last As Date = Date.Parse(Value(query, "date2").TrimEnd("'"c), Globalization.CultureInfo.InvariantCulture)
+                Dim last As Date = Date.Parse(Value(query, "date2"), Globalization.CultureInfo.InvariantCulture)
                 rows = From n In data.<news>
                        Let day = Date.Parse(n.@date, Globalization.CultureInfo.InvariantCulture).Date
                        Where signedIn AndAlso categories.Contains(n.@category) AndAlso day >= first AndAlso day <= last

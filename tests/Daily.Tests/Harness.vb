@@ -62,6 +62,9 @@ Friend Module Harness
                                 End Sub)
                         Next
                     End Sub
+                ' An exception in an event handler goes to this event, not to the caller.
+                Dim onException As ThreadExceptionEventHandler = Sub(sender, e) failure = If(failure, e.Exception)
+                AddHandler Application.ThreadException, onException
                 timer.Start()
                 Try
                     body()
@@ -69,6 +72,7 @@ Friend Module Harness
                     failure = If(failure, ex)
                 End Try
                 timer.Dispose()
+                RemoveHandler Application.ThreadException, onException
                 Forms.LoginForm = Nothing
                 Forms.Form1 = Nothing
                 Forms.OptionsDlg = Nothing

@@ -115,7 +115,12 @@ Public Class JobTests
                 Assert.True(options.CheckBox1.Checked)
                 options.CheckBox1.Checked = False
                 Assert.False(options.Server.Enabled Or options.Port.Enabled)
+
+                options.Cancel_Button.PerformClick()
+                Sql("drop table proxy")
+                Forms.OptionsDlg.Show()
             End Sub)
+        Assert.Contains("no such table: proxy", Assert.Single(Messages))
     End Sub
 
     <Fact>
@@ -128,6 +133,13 @@ Public Class JobTests
                 options.City.Text = "LON"
                 options.Button2.PerformClick()
                 Assert.Equal({"London", "London, Ontario", "Londonderry"}, options.CheckedListBox1.Items.Cast(Of String))
+                ' Without the proxy the search goes the machine's default way, here a loopback port where nothing listens.
+                Net.WebRequest.DefaultWebProxy = New Net.WebProxy("127.0.0.1", 1)
+                options.CheckBox1.Checked = False
+                options.Button2.PerformClick()
+                Assert.Equal({"Please, check your Internet connection!"}, Messages)
+                options.CheckBox1.Checked = True
+                options.Button2.PerformClick()
                 options.CheckedListBox1.SelectedIndex = 1
                 options.ScaleComboBox.Text = "Fahrenheit"
                 options.OK_Button.PerformClick()
@@ -141,7 +153,7 @@ Public Class JobTests
                 options.OK_Button.PerformClick()
                 Assert.Equal(saved, Sql("select KodGoroda, Gorod, Scale from drugoe")(0))
             End Sub)
-        Assert.Empty(Messages)
+        Assert.Single(Messages)
     End Sub
 
     <Fact>
@@ -162,6 +174,15 @@ Public Class JobTests
                 Dim dialog As Daily.LoadNewsDlg = window
                 dialog.Date2.Value = Today.AddDays(1)
                 Assert.Equal(Today, dialog.Date2.Value)
+                ' Each failure is told: the proxy refuses, the proxy is off with no server, pic/ is missing.
+                Sql("update proxy set port = 1")
+                LoadNews(dialog, #11/1/2026#, #11/20/2026#)
+                Sql("update proxy set server = '', isused = 0")
+                LoadNews(dialog, #11/1/2026#, #11/20/2026#)
+                UseStandIn()
+                Directory.Delete("pic")
+                LoadNews(dialog, #11/1/2026#, #11/20/2026#)
+                Directory.CreateDirectory("pic")
                 LoadNews(dialog, #11/1/2026#, #11/20/2026#)
                 Assert.Equal("Download complete!!!", dialog.Label1.Text)
                 LoadNews(dialog, #11/1/2026#, #11/20/2026#)
@@ -171,7 +192,9 @@ Public Class JobTests
             New Object() {102L, 2L, "Home side wins the cup", "A late goal settled the final. The team returns to the city on Sunday.", #11/9/2026 6:40:00 PM#, "stadium.png"},
             New Object() {104L, 1L, "New bridge opens to traffic", "Cars crossed the new bridge for the first time this morning. Trams follow in spring.", #11/18/2026 7:30:00 AM#, "bridge.png"}},
             Sql("select * from news order by id"))
-        Assert.Equal({"You can't select this date"}, Messages)
+        Dim check As String = "Please, check your Internet connection!"
+        Assert.Equal({"You can't select this date", check, check}, Messages.Take(3))
+        Assert.Equal(4, Messages.Count)
         Assert.Equal({"bridge.png", "harbour.png", "stadium.png"}, Directory.GetFiles("pic").Select(AddressOf Path.GetFileName).OrderBy(Function(name) name))
         Assert.StartsWith("New bridge opens to traffic|", page)
         Assert.EndsWith("|True|page 1 of 3", page)
@@ -181,11 +204,12 @@ Public Class JobTests
     Public Sub CleanDbDeletesTheNewsAndTheirPictures()
         Run(Sub()
                 UseStandIn()
+                Sql("update vhod set name = 'oleg', pass = 'river&3', IsShowUser = 1 where id = 1")
                 Forms.LoginForm.Show()
                 Dim dialog As Daily.LoadNewsDlg = Forms.LoadNewsDlg
                 dialog.Show()
                 LoadNews(dialog, #11/1/2026#, #11/30/2026#)
-                Assert.Equal(4, Directory.GetFiles("pic").Length)
+                Assert.Equal(6, Directory.GetFiles("pic").Length)
                 Dim options As Daily.OptionsDlg = Forms.OptionsDlg
                 options.Show()
                 options.TabControl1.SelectedTab = options.TabPage1
@@ -193,7 +217,11 @@ Public Class JobTests
                 Assert.Empty(Sql("select * from news"))
                 Assert.Empty(Directory.GetFiles("pic"))
                 Assert.Equal("There is no news", Forms.Form1.TitleLabel.Text)
+                Sql("drop table news")
+                options.Button1.PerformClick()
             End Sub)
-        Assert.Equal({"All data is deleted!!!"}, Messages)
+        Assert.Equal("All data is deleted!!!", Messages(0))
+        Assert.Contains("no such table: news", Messages(1))
+        Assert.Equal(2, Messages.Count)
     End Sub
 End Class
