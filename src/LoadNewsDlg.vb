@@ -7,8 +7,8 @@ Public Class LoadNewsDlg
     Dim xmldoc As New XmlDocument()
     Public Server As String, Port As Integer, IsUsed As Integer
     Private isBusy As Boolean
-    Private websiteNodes As XmlNodeList
-    Private webSiteNode As XmlNode
+    Private newsNodes As XmlNodeList
+    Private newsNode As XmlNode
     Private mainnews As String, restext As String
     Private cn As OleDbConnection
     Private ds As New DataSet
@@ -62,7 +62,7 @@ Public Class LoadNewsDlg
         cn.Close()
     End Sub
 
-    Private Sub Dialog2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub LoadNewsDlg_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ProgressBar1.Visible = False
         ProgressBar1.Value = 0
         Label1.Text = "Press 'Load' to download news"
@@ -101,27 +101,27 @@ Public Class LoadNewsDlg
             Try
 
                 xmldoc.Load("~news.tmp")
-                websiteNodes = xmldoc.GetElementsByTagName("row")
+                newsNodes = xmldoc.GetElementsByTagName("row")
                 cn.Open()
 
-                For Each webSiteNode In websiteNodes
+                For Each newsNode In newsNodes
 
                     mainnews = ""
                     Dim subMainnews As String = ""
-                    Dim websitedetails As XmlNodeList = webSiteNode.ChildNodes
-                    For Each websitedetail As XmlNode In websitedetails
+                    Dim newsDetails As XmlNodeList = newsNode.ChildNodes
+                    For Each newsDetail As XmlNode In newsDetails
 
 
-                        If websitedetail.Name = "news_id" Then id = CInt(websitedetail.InnerText)
-                        If websitedetail.Name = "news_category" Then catid = CInt(websitedetail.InnerText)
-                        If websitedetail.Name = "news_title" Then title = websitedetail.InnerText
-                        If websitedetail.Name = "spisokimage" Then imageq = websitedetail.InnerText
-                        If websitedetail.Name = "news_body" Then subMainnews = websitedetail.InnerText
-                        If websitedetail.Name = "news_extended" Then mainnews = websitedetail.InnerText
-                        If websitedetail.Name = "news_nomdate" Then
-                            vremya = Format(CDate(websitedetail.InnerText), "s")
+                        If newsDetail.Name = "news_id" Then id = CInt(newsDetail.InnerText)
+                        If newsDetail.Name = "news_category" Then catid = CInt(newsDetail.InnerText)
+                        If newsDetail.Name = "news_title" Then title = newsDetail.InnerText
+                        If newsDetail.Name = "spisokimage" Then imageq = newsDetail.InnerText
+                        If newsDetail.Name = "news_body" Then subMainnews = newsDetail.InnerText
+                        If newsDetail.Name = "news_extended" Then mainnews = newsDetail.InnerText
+                        If newsDetail.Name = "news_nomdate" Then
+                            vremya = Format(CDate(newsDetail.InnerText), "s")
                         End If
-                    Next websitedetail
+                    Next newsDetail
                     cmd = New OleDbCommand("insert into news(id, catid,title,mainnews,newsdate, picture) values (@id,@catid,@title,@mainnews, @vremya, @imageq)", cn)
                     Dim parameter As OleDbParameter
                     parameter = cmd.Parameters.AddWithValue("@id", SqlDbType.Int)

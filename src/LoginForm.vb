@@ -43,19 +43,19 @@ Public Class LoginForm
                 Dim uri_category As New Uri("http://news-service.example/getcategory.php?user_loginname=" & Uri.EscapeDataString(UsernameTextBox.Text))
 
                 webClient.Proxy = myWebProxy
-                Dim razmerMS As New MemoryStream(webClient.DownloadData(uri_login.ToString()))
-                doc.Load(razmerMS)
-                Dim razmerMS2 As New MemoryStream(webClient.DownloadData(uri_category.ToString()))
-                doc2.Load(razmerMS2)
+                Dim loginStream As New MemoryStream(webClient.DownloadData(uri_login.ToString()))
+                doc.Load(loginStream)
+                Dim categoryStream As New MemoryStream(webClient.DownloadData(uri_category.ToString()))
+                doc2.Load(categoryStream)
             Else
                 webClient.Proxy = WebRequest.DefaultWebProxy
                 Dim uri_category As New Uri("http://news-service.example/getcategory.php?user_loginname=" & Uri.EscapeDataString(UsernameTextBox.Text))
                 Dim uri_login As New Uri("http://news-service.example/getlogin.php?user_loginname=" & Uri.EscapeDataString(UsernameTextBox.Text) & "&user_password=" & Uri.EscapeDataString(PasswordTextBox.Text))
 
-                Dim razmerMS As New MemoryStream(webClient.DownloadData(uri_login.ToString()))
-                doc.Load(razmerMS)
-                Dim razmerMS2 As New MemoryStream(webClient.DownloadData(uri_category.ToString()))
-                doc2.Load(razmerMS2)
+                Dim loginStream As New MemoryStream(webClient.DownloadData(uri_login.ToString()))
+                doc.Load(loginStream)
+                Dim categoryStream As New MemoryStream(webClient.DownloadData(uri_category.ToString()))
+                doc2.Load(categoryStream)
             End If
 
             Dim iCount As Integer = 0

@@ -43,7 +43,7 @@ Partial Class OptionsDlg
         Me.Label4 = New System.Windows.Forms.Label
         Me.PictureBox3 = New System.Windows.Forms.PictureBox
         Me.ScaleComboBox = New System.Windows.Forms.ComboBox
-        Me.CheckedListBox1 = New System.Windows.Forms.ListBox
+        Me.CityListBox = New System.Windows.Forms.ListBox
         Me.webClient = New System.Net.WebClient
         Me.TableLayoutPanel1.SuspendLayout()
         Me.TabPage1.SuspendLayout()
@@ -226,7 +226,7 @@ Partial Class OptionsDlg
         Me.TabPage3.Controls.Add(Me.Label4)
         Me.TabPage3.Controls.Add(Me.PictureBox3)
         Me.TabPage3.Controls.Add(Me.ScaleComboBox)
-        Me.TabPage3.Controls.Add(Me.CheckedListBox1)
+        Me.TabPage3.Controls.Add(Me.CityListBox)
         Me.TabPage3.Location = New System.Drawing.Point(4, 22)
         Me.TabPage3.Name = "TabPage3"
         Me.TabPage3.Padding = New System.Windows.Forms.Padding(3)
@@ -297,14 +297,14 @@ Partial Class OptionsDlg
         Me.ScaleComboBox.Size = New System.Drawing.Size(148, 21)
         Me.ScaleComboBox.TabIndex = 9
         '
-        'CheckedListBox1
+        'CityListBox
         '
-        Me.CheckedListBox1.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.CheckedListBox1.FormattingEnabled = True
-        Me.CheckedListBox1.Location = New System.Drawing.Point(188, 24)
-        Me.CheckedListBox1.Name = "CheckedListBox1"
-        Me.CheckedListBox1.Size = New System.Drawing.Size(166, 121)
-        Me.CheckedListBox1.TabIndex = 5
+        Me.CityListBox.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.CityListBox.FormattingEnabled = True
+        Me.CityListBox.Location = New System.Drawing.Point(188, 24)
+        Me.CityListBox.Name = "CityListBox"
+        Me.CityListBox.Size = New System.Drawing.Size(166, 121)
+        Me.CityListBox.TabIndex = 5
         '
         'webClient
         '
@@ -364,7 +364,7 @@ Partial Class OptionsDlg
     Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents ScaleComboBox As System.Windows.Forms.ComboBox
-    Friend WithEvents CheckedListBox1 As System.Windows.Forms.ListBox
+    Friend WithEvents CityListBox As System.Windows.Forms.ListBox
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents City As System.Windows.Forms.TextBox
     Friend WithEvents Button2 As System.Windows.Forms.Button

@@ -9,7 +9,7 @@ Public Class OptionsDlg
     Dim nCity As String
     Dim CityName As String
     ''' <summary>
-    ''' Holds location codes in step with CheckedListBox1: list item i has its code in AllCodes(i).
+    ''' Holds location codes in step with CityListBox: list item i has its code in AllCodes(i).
     ''' There are 101 slots (0 to 100).
     ''' </summary>
     Dim AllCodes(100) As String
@@ -69,8 +69,8 @@ Public Class OptionsDlg
     End Sub
 
 
-    Private Sub Proxy_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        CheckedListBox1.Items.Clear()
+    Private Sub OptionsDlg_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        CityListBox.Items.Clear()
         Dim strConnection As String = "provider=Microsoft.Jet.OLEDB.4.0;data source=main;Persist Security Info=True;Jet OLEDB:Database Password=YOUR_DB_PASSWORD"
         Dim cn As New OleDb.OleDbConnection(strConnection)
         Dim cmd As OleDb.OleDbCommand
@@ -112,13 +112,13 @@ Public Class OptionsDlg
             cn.Close()
             Exit Sub
         End Try
-        Dim IndexOfCityCombo As Integer = 0
+        Dim IndexOfCity As Integer = 0
         While (reader.Read())
-            CheckedListBox1.Items.Add(reader(2).ToString)
+            CityListBox.Items.Add(reader(2).ToString)
             ScaleComboBox.SelectedText = reader(3).ToString
             ' Slot 0 gets the saved code, so picking the loaded city again keeps its code.
-            AllCodes(IndexOfCityCombo) = reader(1).ToString
-            IndexOfCityCombo = IndexOfCityCombo + 1
+            AllCodes(IndexOfCity) = reader(1).ToString
+            IndexOfCity = IndexOfCity + 1
         End While
 
         cn.Close()
@@ -176,14 +176,14 @@ Public Class OptionsDlg
         Dim xNode As XmlNode
         Dim xNodeList As XmlNodeList
         Try
-            CheckedListBox1.Items.Clear()
+            CityListBox.Items.Clear()
             If CheckBox1.CheckState = CheckState.Checked Then
                 ' CInt throws on a non-numeric port, and the Catch below handles it.
                 Dim proxy As New WebProxy(Server.Text, CInt(Port.Text))
-                Dim reduri As New Uri("http://xoap.weather.com/search/search?where='" & City.Text & "'")
+                Dim uri As New Uri("http://xoap.weather.com/search/search?where='" & City.Text & "'")
                 Me.webClient.Proxy = proxy
                 Dim mem As MemoryStream
-                mem = New MemoryStream(webClient.DownloadData(reduri.ToString))
+                mem = New MemoryStream(webClient.DownloadData(uri.ToString))
                 xmldoc.Load(mem)
             Else
                 Dim uri As New Uri("http://xoap.weather.com/search/search?where='" & City.Text & "'")
@@ -195,11 +195,11 @@ Public Class OptionsDlg
             xNodeList = xmldoc.GetElementsByTagName("search")
             For Each xNode In xNodeList
                 Dim indexforcode As Integer = 0
-                For Each xNodes As XmlNode In xNode
-                    Dim attrCol As XmlAttributeCollection = xNodes.Attributes
+                For Each cityNode As XmlNode In xNode
+                    Dim attrCol As XmlAttributeCollection = cityNode.Attributes
                     Dim attr As XmlAttribute
                     attr = attrCol.ItemOf("id")
-                    CheckedListBox1.Items.Add(xNodes.InnerText)
+                    CityListBox.Items.Add(cityNode.InnerText)
                     AllCodes(indexforcode) = attr.Value
                     indexforcode = indexforcode + 1
                 Next
@@ -216,14 +216,14 @@ Public Class OptionsDlg
         FindCity()
     End Sub
 
-    Private Sub CheckedListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckedListBox1.SelectedIndexChanged
+    Private Sub CityListBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CityListBox.SelectedIndexChanged
         ' SelectedIndex is -1 when the list is cleared or has no selection, and AllCodes must not
         ' be read then.
-        If CheckedListBox1.SelectedIndex < 0 Then
+        If CityListBox.SelectedIndex < 0 Then
             Exit Sub
         End If
-        nCity = AllCodes(CheckedListBox1.SelectedIndex).ToString
-        CityName = CheckedListBox1.Text
+        nCity = AllCodes(CityListBox.SelectedIndex).ToString
+        CityName = CityListBox.Text
         ScaleComboBox.Enabled = True
     End Sub
 

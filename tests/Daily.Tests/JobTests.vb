@@ -132,7 +132,7 @@ Public Class JobTests
                 options.TabControl1.SelectedTab = options.TabPage3
                 options.City.Text = "LON"
                 options.Button2.PerformClick()
-                Assert.Equal({"London", "London, Ontario", "Londonderry"}, options.CheckedListBox1.Items.Cast(Of String))
+                Assert.Equal({"London", "London, Ontario", "Londonderry"}, options.CityListBox.Items.Cast(Of String))
                 ' Without the proxy the search goes the machine's default way, here a loopback port where nothing listens.
                 Net.WebRequest.DefaultWebProxy = New Net.WebProxy("127.0.0.1", 1)
                 options.CheckBox1.Checked = False
@@ -140,7 +140,7 @@ Public Class JobTests
                 Assert.Equal({"Please, check your Internet connection!"}, Messages)
                 options.CheckBox1.Checked = True
                 options.Button2.PerformClick()
-                options.CheckedListBox1.SelectedIndex = 1
+                options.CityListBox.SelectedIndex = 1
                 options.ScaleComboBox.Text = "Fahrenheit"
                 options.OK_Button.PerformClick()
                 Dim saved As Object() = {"LOND0002", "London, Ontario", "Fahrenheit"}
@@ -148,7 +148,7 @@ Public Class JobTests
 
                 options = Forms.OptionsDlg
                 options.Show()
-                Assert.Equal({"London, Ontario"}, options.CheckedListBox1.Items.Cast(Of String))
+                Assert.Equal({"London, Ontario"}, options.CityListBox.Items.Cast(Of String))
                 Assert.Equal("Fahrenheit", options.ScaleComboBox.Text)
                 options.OK_Button.PerformClick()
                 Assert.Equal(saved, Sql("select KodGoroda, Gorod, Scale from drugoe")(0))
