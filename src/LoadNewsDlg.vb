@@ -97,7 +97,7 @@ Public Class LoadNewsDlg
             Button1.Enabled = True
             Exit Sub
         End Try
-        If Not webClient.IsBusy Then
+        If Not isdown = "download" Then
             Try
 
                 xmldoc.Load("~news.tmp")

@@ -72,6 +72,8 @@ Friend Module Harness
                     failure = If(failure, ex)
                 End Try
                 timer.Dispose()
+                ' Closing Form1 calls Application.Exit, whose quit message would end the next Run's first window at once.
+                Application.DoEvents()
                 RemoveHandler Application.ThreadException, onException
                 Forms.LoginForm = Nothing
                 Forms.Form1 = Nothing
