@@ -6,19 +6,16 @@ Imports System.IO
 Public Class LoadNewsDlg
     Dim xmldoc As New XmlDocument()
     Public Server As String, Port As Integer, IsUsed As Integer
-    Private isBusy As Boolean
     Private newsNodes As XmlNodeList
     Private newsNode As XmlNode
     Private mainnews As String, restext As String
     Private cn As OleDbConnection
-    Private ds As New DataSet
     Private cmd As OleDbCommand = New OleDbCommand("select id, name from category", cn)
     Private id As Integer, title As String, catid As Integer, vremya As Date, imageq As String
 
     Private svImage As Image
     Private objImage As MemoryStream
     Dim sURL As String
-    Const isdown As String = "PV"
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
@@ -33,8 +30,6 @@ Public Class LoadNewsDlg
         Dim cn As OleDbConnection
         Dim cmd As OleDbCommand
         Dim reader As OleDbDataReader
-        Dim ds As New DataSet
-        Dim val As Integer = 1, s2 As String
         cn = New OleDbConnection("provider=Microsoft.Jet.OLEDB.4.0;data source=main;Persist Security Info=True;Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER")
         cmd = New OleDbCommand("select id, server,port,isused from proxy where id=1", cn)
         cn.Open()
@@ -46,15 +41,14 @@ Public Class LoadNewsDlg
             Exit Sub
         End Try
         While reader.Read
-            s2 = CStr(reader(2).ToString)
             If reader(3) = 1 Then
                 IsUsed = 1
                 Server = reader(1).ToString
-                Port = CStr(reader(2).ToString)
+                Port = reader(2).ToString
             Else
                 IsUsed = 0
                 Server = reader(1).ToString
-                Port = CStr(reader(2).ToString)
+                Port = reader(2).ToString
             End If
 
         End While
@@ -123,13 +117,12 @@ Public Class LoadNewsDlg
                         End If
                     Next newsDetail
                     cmd = New OleDbCommand("insert into news(id, catid,title,mainnews,newsdate, picture) values (@id,@catid,@title,@mainnews, @vremya, @imageq)", cn)
-                    Dim parameter As OleDbParameter
-                    parameter = cmd.Parameters.AddWithValue("@id", SqlDbType.Int)
-                    parameter = cmd.Parameters.AddWithValue("@catid", SqlDbType.Int)
-                    parameter = cmd.Parameters.AddWithValue("@title", SqlDbType.VarChar)
-                    parameter = cmd.Parameters.AddWithValue("@mainnews", SqlDbType.VarChar)
-                    parameter = cmd.Parameters.AddWithValue("@vremya", SqlDbType.DateTime)
-                    parameter = cmd.Parameters.AddWithValue("@imageq", SqlDbType.VarChar)
+                    cmd.Parameters.AddWithValue("@id", SqlDbType.Int)
+                    cmd.Parameters.AddWithValue("@catid", SqlDbType.Int)
+                    cmd.Parameters.AddWithValue("@title", SqlDbType.VarChar)
+                    cmd.Parameters.AddWithValue("@mainnews", SqlDbType.VarChar)
+                    cmd.Parameters.AddWithValue("@vremya", SqlDbType.DateTime)
+                    cmd.Parameters.AddWithValue("@imageq", SqlDbType.VarChar)
                     cmd.Parameters("@id").Value = id
                     cmd.Parameters("@catid").Value = catid
                     cmd.Parameters("@title").Value = title
@@ -138,7 +131,6 @@ Public Class LoadNewsDlg
                     cmd.Parameters("@vremya").Value = vremya
 
                     sURL = Trim("http://portal.example/e107_images/newspost_images/" & imageq)
-                    Dim url As New Uri(sURL)
 
                     If Not sURL.ToLower().StartsWith("http://") Then
                         sURL = "http://" & sURL
@@ -152,9 +144,8 @@ Public Class LoadNewsDlg
                     End If
 
 
-                    Dim KB As Byte = Nothing
                     Dim myUri As New Uri(sURL)
-                    objImage = New MemoryStream(WebClient1.DownloadData((myUri)))
+                    objImage = New MemoryStream(WebClient1.DownloadData(myUri))
 
 
                     svImage = Image.FromStream(objImage)

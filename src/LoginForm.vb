@@ -16,10 +16,9 @@ Public Class LoginForm
         Dim con As New OleDbConnection("provider=Microsoft.Jet.OLEDB.4.0;data source=main;Persist Security Info=True;Jet OLEDB:Database Password=<database-password>")
         con.Open()
         Dim cmd As New OleDbCommand("update vhod set id=1, name=@user, pass=@pass, IsShowUser=@is where id=1", con)
-        Dim p As OleDbParameter
-        p = cmd.Parameters.AddWithValue("@user", SqlDbType.VarChar)
-        p = cmd.Parameters.AddWithValue("@pass", SqlDbType.VarChar)
-        p = cmd.Parameters.AddWithValue("@is", SqlDbType.Int)
+        cmd.Parameters.AddWithValue("@user", SqlDbType.VarChar)
+        cmd.Parameters.AddWithValue("@pass", SqlDbType.VarChar)
+        cmd.Parameters.AddWithValue("@is", SqlDbType.Int)
         If SavePass.CheckState = CheckState.Checked Then
             cmd.Parameters("@user").Value = UsernameTextBox.Text
             cmd.Parameters("@pass").Value = PasswordTextBox.Text
@@ -36,7 +35,7 @@ Public Class LoginForm
 
         Try
             If LoadNewsDlg.IsUsed = 1 Then
-                Dim myWebProxy As New Net.WebProxy(LoadNewsDlg.Server.ToString(), LoadNewsDlg.Port)
+                Dim myWebProxy As New Net.WebProxy(LoadNewsDlg.Server, LoadNewsDlg.Port)
 
                 Dim uri_login As New Uri("http://news-service.example/getlogin.php?user_loginname=" & Uri.EscapeDataString(UsernameTextBox.Text) & "&user_password=" & Uri.EscapeDataString(PasswordTextBox.Text))
 
@@ -94,9 +93,8 @@ Public Class LoginForm
 
 
                     Dim cmd2 As New OleDbCommand("insert into category(id, name) values (@catid,@catname)", con)
-                    Dim p2 As OleDbParameter
-                    p2 = cmd2.Parameters.AddWithValue("@catid", SqlDbType.Int)
-                    p2 = cmd2.Parameters.AddWithValue("@catname", SqlDbType.Int)
+                    cmd2.Parameters.AddWithValue("@catid", SqlDbType.Int)
+                    cmd2.Parameters.AddWithValue("@catname", SqlDbType.Int)
                     cmd2.Parameters("@catid").Value = category_id
                     cmd2.Parameters("@catname").Value = category_name
 
@@ -132,9 +130,6 @@ Public Class LoginForm
     End Sub
 
     Sub GetUserPass()
-        Dim ds As New DataSet()
-        Dim my_id As Integer = 1
-
         Dim con As New OleDbConnection("provider=Microsoft.Jet.OLEDB.4.0;data source=main;Persist Security Info=True;Jet OLEDB:Database Password=<database-password>")
         con.Open()
         Dim cmd As New OleDbCommand("select name, pass,IsShowUser from vhod where id=1", con)
@@ -146,7 +141,6 @@ Public Class LoginForm
             con.Close()
             Exit Sub
         End Try
-        Dim count As Integer = 0
         Do While dr.Read()
             If dr(2).ToString = "1" Then
                 SavePass.CheckState = CheckState.Checked

@@ -4,8 +4,6 @@ Imports System.Xml
 
 Public Class OptionsDlg
     Private xmldoc As New XmlDocument
-    Private IsUsed As Integer
-    Private isBusy As Boolean
     Dim nCity As String
     Dim CityName As String
     ''' <summary>
@@ -19,14 +17,13 @@ Public Class OptionsDlg
         Dim strConnection As String = "provider=Microsoft.Jet.OLEDB.4.0;data source=main;Persist Security Info=True;Jet OLEDB:Database Password=YOUR_DB_PASSWORD"
         Dim cn As New OleDb.OleDbConnection(strConnection)
         Dim cmd As OleDb.OleDbCommand
-        Dim par As OleDb.OleDbParameter
         ' OLE DB binds parameters by position, not by name, so the AddWithValue calls must stay in
         ' the same order as the placeholders in the SQL. The SqlDbType arguments are only initial
         ' values, and the assignments below replace them.
         cmd = New OleDb.OleDbCommand("update proxy set id=1, server=@server,port=@port, isused=@isused where id=1", cn)
-        par = cmd.Parameters.AddWithValue("@server", SqlDbType.VarChar)
-        par = cmd.Parameters.AddWithValue("@port", SqlDbType.Int)
-        par = cmd.Parameters.AddWithValue("@isused", SqlDbType.Int)
+        cmd.Parameters.AddWithValue("@server", SqlDbType.VarChar)
+        cmd.Parameters.AddWithValue("@port", SqlDbType.Int)
+        cmd.Parameters.AddWithValue("@isused", SqlDbType.Int)
         cmd.Parameters("@server").Value = Server.Text
         cmd.Parameters("@port").Value = Port.Text
         If CheckBox1.Checked = True Then
@@ -40,9 +37,9 @@ Public Class OptionsDlg
         ' are left unchanged.
         If nCity <> "" Then
             cmd = New OleDb.OleDbCommand("update drugoe set id=1, KodGoroda=@KodGoroda, Gorod=@Gorod, Scale=@Scale where id=1", cn)
-            par = cmd.Parameters.AddWithValue("@KodGoroda", SqlDbType.VarChar)
-            par = cmd.Parameters.AddWithValue("@Gorod", SqlDbType.VarChar)
-            par = cmd.Parameters.AddWithValue("@Scale", SqlDbType.VarChar)
+            cmd.Parameters.AddWithValue("@KodGoroda", SqlDbType.VarChar)
+            cmd.Parameters.AddWithValue("@Gorod", SqlDbType.VarChar)
+            cmd.Parameters.AddWithValue("@Scale", SqlDbType.VarChar)
             cmd.Parameters("@KodGoroda").Value = nCity
             cmd.Parameters("@Gorod").Value = CityName
 
@@ -75,8 +72,6 @@ Public Class OptionsDlg
         Dim cn As New OleDb.OleDbConnection(strConnection)
         Dim cmd As OleDb.OleDbCommand
         Dim reader As OleDb.OleDbDataReader
-        Dim dataSet As New DataSet()
-        Dim i As Int32 = 1
         cmd = New OleDb.OleDbCommand("select id, server,port,isused from proxy where id=1", cn)
         cn.Open()
         Try
@@ -90,7 +85,6 @@ Public Class OptionsDlg
         ' Disabled fields are still filled so the stored values show when the proxy is turned back
         ' on.
         While (reader.Read())
-            Dim str As String = CStr(reader(2).ToString)
             If reader(3) = 1 Then
                 CheckBox1.Checked = True
                 Server.Text = reader(1).ToString
@@ -144,8 +138,6 @@ Public Class OptionsDlg
         Dim cmd As OleDb.OleDbCommand
         Dim cmd2 As OleDb.OleDbCommand
         Dim reader As OleDb.OleDbDataReader
-        Dim dataSet As New DataSet()
-        Dim i As Int32 = 1
         cmd = New OleDb.OleDbCommand("delete * from news", cn)
         cmd2 = New OleDb.OleDbCommand("select * from news", cn)
         cn.Open()
@@ -161,7 +153,7 @@ Public Class OptionsDlg
         ' the news rows. A file that fails to delete is skipped so the rest still go.
         While (reader.Read())
             Try
-                My.Computer.FileSystem.DeleteFile(System.IO.Path.GetFullPath("pic/" + reader(5).ToString).ToString)
+                My.Computer.FileSystem.DeleteFile(System.IO.Path.GetFullPath("pic/" + reader(5).ToString))
             Catch exp As Exception
 
             End Try
