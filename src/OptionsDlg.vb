@@ -109,7 +109,7 @@ Public Class OptionsDlg
         Dim IndexOfCity As Integer = 0
         While (reader.Read())
             CityListBox.Items.Add(reader(2).ToString)
-            ScaleComboBox.SelectedText = reader(3).ToString
+            ScaleComboBox.Text = reader(3).ToString
             ' Slot 0 gets the saved code, so picking the loaded city again keeps its code.
             AllCodes(IndexOfCity) = reader(1).ToString
             IndexOfCity = IndexOfCity + 1

@@ -154,6 +154,14 @@ Public Class JobTests
                 Assert.Equal(saved, Sql("select KodGoroda, Gorod, Scale from drugoe")(0))
             End Sub)
         Assert.Single(Messages)
+
+        ' The dialog is opened again as the same instance, and loads again.
+        Dim scales As New List(Of String)
+        Run(Sub()
+                Forms.OptionsDlg.ShowDialog()
+                Forms.OptionsDlg.ShowDialog()
+            End Sub, Sub(window As Form) scales.Add(DirectCast(window, Daily.OptionsDlg).ScaleComboBox.Text))
+        Assert.Equal({"Celsius", "Celsius"}, scales)
     End Sub
 
     <Fact>
